@@ -8,7 +8,7 @@ Public Class ColCalques : Inherits KeyedCollection(Of String, ClassCalque)
     ''' <summary>
     ''' Skips the item when Key is already present, where the base Add would throw.
     ''' </summary>
-    Friend Shadows Sub Add(ByVal Key As String, ByRef Item As ClassCalque)
+    Friend Overloads Sub Add(ByVal Key As String, ByRef Item As ClassCalque)
         If Not Me.Contains(Key) Then
             MyBase.Add(Item)
         End If
