@@ -220,9 +220,8 @@ Public Class ClassPrez
         Try
 
             Dim PowerPointApp As PowerPoint.Application
-            Dim objectId = New Guid("91493441-5A91-11CF-8700-00AA0060263B")
-            ' Created late through the COM class id and used as a PowerPoint application.
-            PowerPointApp = Activator.CreateInstance(Type.GetTypeFromCLSID(objectId))
+            ' Created late by its ProgId and used as a PowerPoint application.
+            PowerPointApp = CreateObject("PowerPoint.Application")
 
             System.Windows.Forms.Application.DoEvents()
 
@@ -316,8 +315,7 @@ Public Class ClassPrez
             Next
 
             Dim PowerPointApp As PowerPoint.Application
-            Dim objectId = New Guid("91493441-5A91-11CF-8700-00AA0060263B")
-            PowerPointApp = Activator.CreateInstance(Type.GetTypeFromCLSID(objectId))
+            PowerPointApp = CreateObject("PowerPoint.Application")
 
             System.Windows.Forms.Application.DoEvents()
 
