@@ -151,6 +151,8 @@ Public Class FormPrez
             End If
 
             It2 = It.Clone()
+            ' Mono's Clone copies the image index but not the key that the thumbnails are listed by.
+            It2.ImageKey = It.ImageKey
             ListView1.Items.Insert(newIndex, It2)
             ListView1.Items.Remove(It)
         Next
