@@ -59,11 +59,6 @@ Namespace Microsoft.Office.Tools.Ribbon
     End Class
 
     Public Class RibbonControlEventArgs : Inherits EventArgs
-        Public ReadOnly Control As RibbonControl
-
-        Public Sub New(ByVal control As RibbonControl)
-            Me.Control = control
-        End Sub
     End Class
 
     Public Class RibbonControlId
@@ -100,7 +95,7 @@ Namespace Microsoft.Office.Tools.Ribbon
         Public Event DialogLauncherClick(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
 
         Public Sub PerformDialogLauncherClick()
-            If DialogLauncher IsNot Nothing Then RaiseEvent DialogLauncherClick(Me, New RibbonControlEventArgs(Me))
+            If DialogLauncher IsNot Nothing Then RaiseEvent DialogLauncherClick(Me, New RibbonControlEventArgs)
         End Sub
     End Class
 
@@ -121,7 +116,7 @@ Namespace Microsoft.Office.Tools.Ribbon
         ''' A disabled button takes no click.
         ''' </summary>
         Public Sub PerformClick()
-            If Enabled Then RaiseEvent Click(Me, New RibbonControlEventArgs(Me))
+            If Enabled Then RaiseEvent Click(Me, New RibbonControlEventArgs)
         End Sub
     End Class
 
