@@ -237,7 +237,7 @@ Public Class ClassPrez
                 PP = PowerPointApp.Presentations.Add(MsoTriState.msoCTrue)
             End If
             Dim iPlan As Integer = 1
-            Dim diapo As PowerPoint.Slide = PP.Slides.Add(iPlan, PpSlideLayout.ppLayoutCustom)
+            Dim diapo As PowerPoint.Slide = PP.Slides.Add(iPlan, PpSlideLayout.ppLayoutTitleOnly)
             diapo.Shapes.Title.TextFrame.TextRange.Text = Titre
 
             Dim pngfile As String = My.Computer.FileSystem.GetTempFileName & ".png"

@@ -63,9 +63,10 @@ Namespace Microsoft.Office.Interop.PowerPoint
 
     Public Class Slides : Inherits List(Of Slide)
         ''' <summary>
-        ''' Inserts a slide so that it becomes slide number Index.
+        ''' Inserts a slide so that it becomes slide number Index. A custom layout takes AddSlide, not Add.
         ''' </summary>
         Public Overloads Function Add(ByVal Index As Integer, ByVal Layout As PpSlideLayout) As Slide
+            If Layout = PpSlideLayout.ppLayoutCustom Then Throw New ArgumentException("Slides.Add : Invalid enumeration value.")
             Dim slide As New Slide(Layout)
             Insert(Index - 1, slide)
             Return slide

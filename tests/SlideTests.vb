@@ -39,15 +39,20 @@ Public Class SlideTests
     End Function
 
     ''' <summary>
-    ''' What PowerPoint shows when the button's export has made its presentation.
+    ''' What PowerPoint shows when the button's export has made its presentation. An export error's
+    ''' message box is closed, so that the outline then lacks the slides instead of waiting for a click.
     ''' </summary>
     Private Shared Function Outline(ByVal host As VisioHost, ByVal button As String) As String
         Dim printed As New StringWriter
         Dim console As TextWriter = System.Console.Out
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub() Application.OpenForms.Cast(Of Form)().FirstOrDefault()?.Close()
         System.Console.SetOut(printed)
+        timer.Start()
         Try
             host.Execute("click " & button)
         Finally
+            timer.Stop()
             System.Console.SetOut(console)
         End Try
         Return printed.ToString().Replace(vbCr, "")
