@@ -59,6 +59,13 @@ Public Class SlideTests
     End Function
 
     <Fact>
+    Public Sub LoadsWithNoDrawingOpenAndTakesUpTheFirstOneOpened()
+        Dim host As New VisioHost(Nothing)
+        Assert.EndsWith(vbLf & "No window", host.State())
+        Assert.StartsWith("Slide 1/1: Diapo 1 (Page-1)" & vbLf, Run(host, "open " & Copy(), "click ButtonNouvelle"))
+    End Sub
+
+    <Fact>
     Public Sub NewInsertsTheCurrentViewAfterTheCurrentSlideWithTheFirstFreeID()
         Dim host As New VisioHost(Copy())
         Assert.StartsWith("Slide 1/1: Diapo 1 (Page-1)" & vbLf, Run(host, "view 0 10 5 4", "click ButtonNouvelle"))

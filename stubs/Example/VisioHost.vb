@@ -1,7 +1,7 @@
 ' Example host: does Visio's part of loading the add-in. It opens the drawing named on its command
-' line in the Visio stand-in, creates ThisAddIn with that application and its ribbon, raises the
-' ribbon's Load and the add-in's Startup, then reads typed commands, one a line, for what a user
-' does in Visio, and after each prints the ribbon's slide labels and the active window.
+' line, if any, in the Visio stand-in, creates ThisAddIn with that application and its ribbon,
+' raises the ribbon's Load and the add-in's Startup, then reads typed commands, one a line, for what
+' a user does in Visio, and after each prints the ribbon's slide labels and the active window.
 Imports System.Globalization
 Imports Microsoft.Office.Interop.Visio
 Imports Microsoft.Office.Tools.Ribbon
@@ -12,8 +12,11 @@ Public Class VisioHost
     Public ReadOnly AddIn As ThisAddIn
     Public ReadOnly Ribbon As RibbonBase
 
+    ''' <summary>
+    ''' With no fileName, Visio starts with no drawing open, as at its start screen.
+    ''' </summary>
     Public Sub New(ByVal fileName As String)
-        App.Documents.Open(fileName)
+        If fileName IsNot Nothing Then App.Documents.Open(fileName)
         AddIn = New ThisAddIn(App)
         Ribbon = AddIn.CreateRibbonObjects()(0)
         Ribbon.PerformLoad()
@@ -22,7 +25,7 @@ Public Class VisioHost
 
     <STAThread>
     Public Shared Sub Main(ByVal args As String())
-        Dim host As New VisioHost(args(0))
+        Dim host As New VisioHost(args.FirstOrDefault())
         Console.WriteLine(host.State())
         Dim line As String = Console.ReadLine()
         Do While line IsNot Nothing AndAlso line.Trim() <> "quit"
@@ -78,16 +81,17 @@ Public Class VisioHost
     End Function
 
     ''' <summary>
-    ''' The ribbon's slide labels and disabled buttons, then the active window.
+    ''' The ribbon's slide labels and disabled buttons, then the active window, or "No window".
     ''' </summary>
     Public Function State() As String
+        Dim disabled = {"ButtonDebut", "ButtonPrec", "ButtonNouvelle", "ButtonSupprimer", "ButtonSuiv", "ButtonFin", "Button1", "ButtonExport", "Button2"}.Where(Function(name) Not Control(name).Enabled)
+        Dim slide As String = "Slide " & Control("LabelDiapo").Label & ": " & Control("LabelTitre").Label & If(disabled.Any(), ", disabled: " & String.Join(" ", disabled), "") & vbLf
         Dim w As Window = App.ActiveWindow
+        If w Is Nothing Then Return slide & "No window"
         Dim l, t, width, height As Double
         w.GetViewRect(l, t, width, height)
         Dim visible = w.Page.Layers.Where(Function(layer) layer(VisLayerProperties.visLayerVisible).FormulaU <> "0").Select(Function(layer) layer.Name)
-        Dim disabled = {"ButtonDebut", "ButtonPrec", "ButtonNouvelle", "ButtonSupprimer", "ButtonSuiv", "ButtonFin", "Button1", "ButtonExport", "Button2"}.Where(Function(name) Not Control(name).Enabled)
-        Return String.Format(CultureInfo.InvariantCulture, "Slide {0}: {1}{2}" & vbLf & "Window {3} ({4}): {5}, view {6} {7} {8} {9}, rulers {10} grid {11} scrollbars {12} guides {13} page tabs {14} toolbar {15}, visible layers: {16}",
-            Control("LabelDiapo").Label, Control("LabelTitre").Label, If(disabled.Any(), ", disabled: " & String.Join(" ", disabled), ""),
+        Return slide & String.Format(CultureInfo.InvariantCulture, "Window {0} ({1}): {2}, view {3} {4} {5} {6}, rulers {7} grid {8} scrollbars {9} guides {10} page tabs {11} toolbar {12}, visible layers: {13}",
             App.Windows.IndexOf(w) + 1, w.Document.Name, w.Page.Name, l, t, width, height,
             w.ShowRulers, w.ShowGrid, w.ShowScrollBars, w.ShowGuides, w.ShowPageTabs, App.ShowToolbar, String.Join(" ", visible))
     End Function
