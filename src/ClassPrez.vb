@@ -205,9 +205,10 @@ Public Class ClassPrez
                 diapo.Titre = item.Text
                 Diapos.Add(diapo)
             Next
-            ' Without a selection, Index keeps its old value.
+            ' Without a selection, Index keeps its old value, clamped to the slides left: with three
+            ' slides at Index 2 and one deleted, Index 1; with none left, -1.
             If oFormPrez.ListView1.SelectedIndices.Count > 0 Then Index = oFormPrez.ListView1.SelectedIndices(0)
-            If Diapos.Count = 0 Then Index = -1
+            If Index > Diapos.Count - 1 Then Index = Diapos.Count - 1
 
             UpdateRibbon()
         Else

@@ -145,15 +145,12 @@ Public Class SlideTests
     End Sub
 
     ''' <summary>
-    ''' Renames slide 1, deletes slide 2, types a presentation title, hides a layer of slide 3 and
-    ''' drags slide 3 onto the first place. What the dialog shows is read while it is open; Ok is
-    ''' clicked whatever happens, so that a fault can't leave the dialog waiting.
+    ''' Opens the slides dialog, does there what use does with its controls, found by name, and
+    ''' returns the state that Ok leaves. Ok is clicked whatever happens, so that a fault can't leave
+    ''' the dialog waiting.
     ''' </summary>
-    <Fact>
-    Public Sub DialogEditsAndReordersTheSlides()
-        Dim host As New VisioHost(Copy())
-        Run(host, "view 0 10 5 4", "click ButtonNouvelle", "click ButtonNouvelle", "page Page-2", "click ButtonNouvelle")
-        Dim selectedAtOpen As Integer = -1, movedThumbnail As String = Nothing, failure As Exception = Nothing
+    Private Shared Function Dialog(ByVal host As VisioHost, ByVal use As Action(Of Func(Of String, Control))) As String
+        Dim failure As Exception = Nothing
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
@@ -162,23 +159,7 @@ Public Class SlideTests
                 timer.Stop()
                 Dim control = Function(name As String) form.Controls.Find(name, True)(0)
                 Try
-                    Dim list As ListView = control("ListView1")
-                    Dim pick = Sub(i As Integer)
-                                   list.SelectedIndices.Clear()
-                                   list.Items(i).Selected = True
-                               End Sub
-                    selectedAtOpen = list.SelectedIndices(0)
-                    pick(0)
-                    control("TextBoxTitreDiapo").Text = "Start"
-                    pick(1)
-                    CType(control("Button2"), Button).PerformClick()
-                    control("TextBoxTitre").Text = "Tour"
-                    pick(1)
-                    CType(control("ListViewCalques"), ListView).Items(1).Checked = False
-                    Dim target As Rectangle = list.Items(0).Bounds
-                    Dim drop As Point = list.PointToScreen(New Point(target.X + 5, target.Y + 5))
-                    GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {New DragEventArgs(Nothing, 0, drop.X, drop.Y, DragDropEffects.Move, DragDropEffects.Move)})
-                    movedThumbnail = list.Items(0).ImageKey
+                    use(control)
                 Catch ex As Exception
                     failure = ex
                 Finally
@@ -188,12 +169,46 @@ Public Class SlideTests
         timer.Start()
         Dim state As String = Run(host, "click GroupNavig")
         Assert.Null(failure)
+        Return state
+    End Function
+
+    ''' <summary>
+    ''' Renames slide 1, deletes slide 2, types a presentation title, hides a layer of slide 3 and
+    ''' drags slide 3 onto the first place; what the dialog shows is read while it is open. Then
+    ''' deletes the current slide, the last one, which leaves nothing selected.
+    ''' </summary>
+    <Fact>
+    Public Sub DialogEditsAndReordersTheSlides()
+        Dim host As New VisioHost(Copy())
+        Run(host, "view 0 10 5 4", "click ButtonNouvelle", "click ButtonNouvelle", "page Page-2", "click ButtonNouvelle")
+        Dim selectedAtOpen As Integer = -1, movedThumbnail As String = Nothing
+        Dim state As String = Dialog(host,
+            Sub(control)
+                Dim list As ListView = control("ListView1")
+                Dim pick = Sub(i As Integer)
+                               list.SelectedIndices.Clear()
+                               list.Items(i).Selected = True
+                           End Sub
+                selectedAtOpen = list.SelectedIndices(0)
+                pick(0)
+                control("TextBoxTitreDiapo").Text = "Start"
+                pick(1)
+                CType(control("Button2"), Button).PerformClick()
+                control("TextBoxTitre").Text = "Tour"
+                pick(1)
+                CType(control("ListViewCalques"), ListView).Items(1).Checked = False
+                Dim target As Rectangle = list.Items(0).Bounds
+                Dim drop As Point = list.PointToScreen(New Point(target.X + 5, target.Y + 5))
+                GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {New DragEventArgs(Nothing, 0, drop.X, drop.Y, DragDropEffects.Move, DragDropEffects.Move)})
+                movedThumbnail = list.Items(0).ImageKey
+            End Sub)
         Assert.Equal(2, selectedAtOpen)
         Assert.Equal("3", movedThumbnail)
         Assert.StartsWith("Slide 1/2: Diapo 3 (Page-2)" & vbLf, state)
         Assert.EndsWith("visible layers: Furniture", state)
         Assert.StartsWith("Slide 2/2: Start" & vbLf, Run(host, "click ButtonSuiv"))
         Assert.StartsWith("Slide 1" & vbLf & "  Title ""Tour""", Outline(host, "Button2"))
+        Assert.StartsWith("Slide 1/1: Diapo 3 (Page-2)" & vbLf, Dialog(host, Sub(control) CType(control("Button2"), Button).PerformClick()))
     End Sub
 
 End Class
