@@ -241,7 +241,8 @@ Public Class ClassPrez
             Dim diapo As PowerPoint.Slide = PP.Slides.Add(iPlan, PpSlideLayout.ppLayoutTitleOnly)
             diapo.Shapes.Title.TextFrame.TextRange.Text = Titre
 
-            Dim pngfile As String = My.Computer.FileSystem.GetTempFileName & ".png"
+            Dim tempfile As String = My.Computer.FileSystem.GetTempFileName
+            Dim pngfile As String = tempfile & ".png"
 
             Dim vDiapo As ClassDiapo
             For Each vDiapo In Diapos
@@ -295,6 +296,7 @@ Public Class ClassPrez
             Next
 
             If My.Computer.FileSystem.FileExists(pngfile) Then My.Computer.FileSystem.DeleteFile(pngfile)
+            My.Computer.FileSystem.DeleteFile(tempfile)
             PowerPointApp.Activate()
             ' Only the reference is dropped, and PowerPoint stays open for the user.
             PowerPointApp = Nothing
@@ -338,7 +340,9 @@ Public Class ClassPrez
                 diapo.Shapes.Title.TextFrame.TextRange.Text = oApp.ActiveDocument.Name
             End If
 
-            Dim pngfile As String = My.Computer.FileSystem.GetTempFileName & ".png"
+            ' GetTempFileName makes an empty file, deleted at the end; the picture goes to its name + .png.
+            Dim tempfile As String = My.Computer.FileSystem.GetTempFileName
+            Dim pngfile As String = tempfile & ".png"
 
             Dim vDiapo As ClassDiapo
             For Each vDiapo In Diapos
@@ -364,6 +368,7 @@ Public Class ClassPrez
 
 
             My.Computer.FileSystem.DeleteFile(pngfile)
+            My.Computer.FileSystem.DeleteFile(tempfile)
             PowerPointApp.Activate()
             PowerPointApp = Nothing
 
