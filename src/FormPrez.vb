@@ -28,8 +28,8 @@ Public Class FormPrez
             Try
                 ' Any failure is swallowed, whether the page name is missing from the active
                 ' document or a layer read fails. Appliquer and UpdateRibbon still run for the
-                ' slide.
-                v = VisioPrez.oApp.ActiveDocument.Pages(CDiap.PageName)
+                ' slide. The page is looked up after the options and view are shown, so they are
+                ' this slide's even when its page is missing.
 
                 ' Setting Checked fires the CheckedChanged handlers. They write the same values
                 ' back into CDiap and onto the active window.
@@ -45,6 +45,7 @@ Public Class FormPrez
                 LabelLargeur.Text = CDiap.vWidth.ToString
                 LabelHauteur.Text = CDiap.vHeight.ToString
 
+                v = VisioPrez.oApp.ActiveDocument.Pages(CDiap.PageName)
                 For Each cal_ As Layer In v.Layers
                     Dim cc As ClassCalque = Nothing
 
