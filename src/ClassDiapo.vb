@@ -185,14 +185,17 @@ Public Class ClassDiapo
         VisioPrez.oApp.ActiveWindow.GetWindowRect(iLeftDrawing, iTopDrawing, iWidthDrawing, iHeightDrawing)
 
         ' If the capture fails, both images keep their earlier values. If only the thumbnail
-        ' fails, FullImage is already replaced.
+        ' fails, FullImage is already replaced. An image is disposed once it is replaced.
+        Dim oOldImage As Image = Me.FullImage, oOldThumbnail As Image = Me.ThumbnailImage
         Try
             ' The drawing window's offsets are added to the application window's position. For
             ' example, an application window at (100, 50) and a drawing window at (10, 80) give a
             ' capture starting at (110, 130).
             Me.FullImage = VisioPrez.CaptureEcran(iLeftVisio + iLeftDrawing, iTopVisio + iTopDrawing, iWidthDrawing, iHeightDrawing)
+            If oOldImage IsNot Nothing Then oOldImage.Dispose()
             ' The thumbnail is always 128 by 72, whatever the proportions of the capture.
             Me.ThumbnailImage = Me.FullImage.GetThumbnailImage(128, 72, Nothing, System.IntPtr.Zero)
+            If oOldThumbnail IsNot Nothing Then oOldThumbnail.Dispose()
         Catch ex As Exception
 
         End Try
