@@ -305,6 +305,8 @@ Public Class ClassPrez
             ' Slides already added stay in the open presentation.
             MsgBox("Exportation error : " & ex.Message)
         End Try
+        ' Each slide was applied for the export, so the current one comes back on the window.
+        Appliquer()
 
     End Sub
 
@@ -375,6 +377,8 @@ Public Class ClassPrez
         Catch ex As Exception
             MsgBox("Exportation error : " & ex.Message)
         End Try
+        ' Each slide was applied for the export, so the current one comes back on the window.
+        Appliquer()
 
     End Sub
 

@@ -130,18 +130,23 @@ Public Class SlideTests
     <InlineData("ButtonExport", "Picture")>
     Public Sub ObjectAndImagePasteTheShapesInsideEachSlidesView(ByVal button As String, ByVal kind As String)
         Dim host As VisioHost = TwoSlides(Copy(), "5 10 3 2")
+        Run(host, "click ButtonDebut")
         Assert.Equal("Slide 1" & vbLf & "  Title """" 36 20 648 90" & vbLf &
                      "Slide 2" & vbLf & "  Title ""Diapo 1 (Page-1)"" 36 20 648 90" & vbLf & "  " & kind & " of A """" 36 126 144 360" & vbLf &
                      "Slide 3" & vbLf & "  Title ""Diapo 2 (Page-2)"" 36 20 648 90" & vbLf & "  Placeholder """" 36 126 648 360" & vbLf, Outline(host, button))
+        ' The export applies every slide, then the current one again.
+        Assert.Contains("Page-1, view 0 10 5 4,", host.State())
     End Sub
 
     <Fact>
     Public Sub CapturesPutsEachSlidesCaptureUnderTheDocumentsName()
         Dim file As String = Copy()
         Dim host As VisioHost = TwoSlides(file, "5 10 3 2")
+        Run(host, "click ButtonDebut")
         Assert.Equal("Slide 1" & vbLf & "  Title """ & Path.GetFileName(file) & """ 36 20 648 90" & vbLf &
                      "Slide 2" & vbLf & "  Title ""Diapo 1 (Page-1)"" 36 20 648 90" & vbLf & "  Picture """" 36 126 648 360 600x400 px" & vbLf &
                      "Slide 3" & vbLf & "  Title ""Diapo 2 (Page-2)"" 36 20 648 90" & vbLf & "  Picture """" 36 126 648 360 600x400 px" & vbLf, Outline(host, "Button2"))
+        Assert.Contains("Page-1, view 0 10 5 4,", host.State())
     End Sub
 
     ''' <summary>
