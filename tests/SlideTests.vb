@@ -46,7 +46,7 @@ Public Class SlideTests
         Dim printed As New StringWriter
         Dim console As TextWriter = System.Console.Out
         Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub() Application.OpenForms.Cast(Of Form)().FirstOrDefault()?.Close()
+        AddHandler timer.Tick, Sub() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible)?.Close()
         System.Console.SetOut(printed)
         timer.Start()
         Try
