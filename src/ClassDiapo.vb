@@ -232,7 +232,6 @@ Public Class ClassDiapo
 
             VisioPrez.oApp.ActiveWindow.SetViewRect(Me.vLeft, Me.vTop, Me.vWidth, Me.vHeight)
 
-            Dim i As Integer = 0
             For Each oLayer As Layer In VisioPrez.oApp.ActivePage.Layers
                 ' Layers are matched by name. Layers not saved in the slide keep their current
                 ' visibility.

@@ -259,10 +259,8 @@ Public Class ClassPrez
                 'Sélection des bonnes formes
                 Dim vSel As Visio.Selection = oApp.ActivePage.CreateSelection(Visio.VisSelectionTypes.visSelTypeEmpty, Visio.VisSelectMode.visSelModeSkipSuper)
                 Dim Left, Right, Top, Bottom As Double
-                Dim n As String
                 For Each shape As Visio.Shape In oApp.ActivePage.Shapes
                     shape.BoundingBox(1, Left, Top, Right, Bottom)
-                    n = shape.Name
                     ' Keeps shapes inside the slide's rectangle. Y grows upward, so with vTop 10
                     ' and vHeight 4, Bottom must exceed 6.
                     If Left >= vDiapo.vLeft And Right <= vDiapo.vLeft + vDiapo.vWidth And Top <= vDiapo.vTop And Bottom > vDiapo.vTop - vDiapo.vHeight Then
@@ -281,7 +279,6 @@ Public Class ClassPrez
                         shp.Top = sld.Shapes(2).Top
                         Dim MargeX As Double = sld.Shapes(2).Width - shp.Width
                         Dim MargeY As Double = sld.Shapes(2).Height - shp.Height
-                        Dim MargeDimension As Double = 0
                         If MargeX / ratio < MargeY Then
                             shp.Width += MargeX
                         Else
