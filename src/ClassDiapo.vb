@@ -158,9 +158,9 @@ Public Class ClassDiapo
         For Each oLayer As Layer In VisioPrez.oApp.ActivePage.Layers
             oCalque = New ClassCalque()
             oCalque.Nom = oLayer.Name
-            ' A layer counts as visible unless the formula in its cell 4 is exactly "0". Appliquer
-            ' writes "1" or "0" back to the same cell.
-            oCalque.Visible = (oLayer(4).FormulaU <> "0")
+            ' A layer counts as visible unless the formula in its visibility cell is exactly "0".
+            ' Appliquer writes "1" or "0" back to the same cell.
+            oCalque.Visible = (oLayer(VisLayerProperties.visLayerVisible).FormulaU <> "0")
             Me.Calques.Add(oCalque)
         Next
 
@@ -237,9 +237,9 @@ Public Class ClassDiapo
                 ' visibility.
                 If Me.Calques.Contains(oLayer.Name) Then
                     If Me.Calques(oLayer.Name).Visible Then
-                        oLayer(4).FormulaU = "1"
+                        oLayer(VisLayerProperties.visLayerVisible).FormulaU = "1"
                     Else
-                        oLayer(4).FormulaU = "0"
+                        oLayer(VisLayerProperties.visLayerVisible).FormulaU = "0"
                     End If
                 End If
             Next
