@@ -35,10 +35,9 @@ Public Class RibbonPrez
     End Sub
 
     ''' <summary>
-    ''' Despite its name, this handles ButtonExport, labelled Image, and pastes slides as metafile
-    ''' pictures.
+    ''' Handles ButtonExport, labelled Image, pasting each slide as a metafile picture.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As Outil.RibbonControlEventArgs) Handles ButtonExport.Click
+    Private Sub ButtonExport_Click(ByVal sender As System.Object, ByVal e As Outil.RibbonControlEventArgs) Handles ButtonExport.Click
         ' The template is the selected item's Tag; the designer's only item, None, sets no Tag.
         ExporterPowerPoint(Globals.Ribbons.RibbonPrez.DropDownModele.SelectedItem.Tag, PpPasteDataType.ppPasteMetafilePicture)
     End Sub
@@ -53,7 +52,7 @@ Public Class RibbonPrez
     ''' <summary>
     ''' Handles Button1, labelled Object, pasting each slide as an embedded OLE object.
     ''' </summary>
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As Outil.RibbonControlEventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As Outil.RibbonControlEventArgs) Handles Button1.Click
         ExporterPowerPoint(Globals.Ribbons.RibbonPrez.DropDownModele.SelectedItem.Tag, PpPasteDataType.ppPasteOLEObject)
     End Sub
 
