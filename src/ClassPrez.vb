@@ -391,14 +391,14 @@ Public Class ClassPrez
 
         ' The navigation buttons depend only on whether slides exist. The Aller methods check the
         ' bounds themselves.
-        Dim yn As Boolean = Diapos.Count > 0
-        Globals.Ribbons.RibbonPrez.ButtonDebut.Enabled = yn
-        Globals.Ribbons.RibbonPrez.ButtonFin.Enabled = yn
-        Globals.Ribbons.RibbonPrez.ButtonSuiv.Enabled = yn
-        Globals.Ribbons.RibbonPrez.ButtonPrec.Enabled = yn
-        Globals.Ribbons.RibbonPrez.ButtonExport.Enabled = yn
-        Globals.Ribbons.RibbonPrez.ButtonSupprimer.Enabled = yn
-        Globals.Ribbons.RibbonPrez.Button1.Enabled = yn
-        Globals.Ribbons.RibbonPrez.Button2.Enabled = yn
+        Dim HasSlides As Boolean = Diapos.Count > 0
+        Globals.Ribbons.RibbonPrez.ButtonDebut.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.ButtonFin.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.ButtonSuiv.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.ButtonPrec.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.ButtonExport.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.ButtonSupprimer.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.Button1.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.Button2.Enabled = HasSlides
     End Sub
 End Class

@@ -77,7 +77,7 @@ Public Class FormPrez
 
     Public Sub UpdateRibbon()
         Dim x As Integer = -1
-        Dim MaxItems As Boolean
+        Dim HasSlides As Boolean
         If ListView1.SelectedIndices.Count > 0 Then x = ListView1.SelectedIndices(0)
         ' The label shows "2/5" when the second of five slides is selected, and "0/5" with no
         ' selection.
@@ -87,15 +87,15 @@ Public Class FormPrez
         End If
         ' Navigation, export and delete buttons are enabled only while the list has at least one
         ' slide.
-        MaxItems = ListView1.Items.Count > 0
-        Globals.Ribbons.RibbonPrez.ButtonDebut.Enabled = MaxItems
-        Globals.Ribbons.RibbonPrez.ButtonFin.Enabled = MaxItems
-        Globals.Ribbons.RibbonPrez.ButtonSuiv.Enabled = MaxItems
-        Globals.Ribbons.RibbonPrez.ButtonPrec.Enabled = MaxItems
-        Globals.Ribbons.RibbonPrez.ButtonExport.Enabled = MaxItems
-        Globals.Ribbons.RibbonPrez.ButtonSupprimer.Enabled = MaxItems
-        Globals.Ribbons.RibbonPrez.Button1.Enabled = MaxItems
-        Globals.Ribbons.RibbonPrez.Button2.Enabled = MaxItems
+        HasSlides = ListView1.Items.Count > 0
+        Globals.Ribbons.RibbonPrez.ButtonDebut.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.ButtonFin.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.ButtonSuiv.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.ButtonPrec.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.ButtonExport.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.ButtonSupprimer.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.Button1.Enabled = HasSlides
+        Globals.Ribbons.RibbonPrez.Button2.Enabled = HasSlides
         Globals.Ribbons.RibbonPrez.PerformLayout()
         System.Windows.Forms.Application.DoEvents()
     End Sub
