@@ -51,13 +51,13 @@ Public Class ClassPrez
             Dim xmlele As XmlElement
             xmlele = xmlDoc.CreateElement("SolutionXML")
             xmlDoc.AppendChild(xmlele)
-            Dim xmlns As XmlAttribute, xmlns2 As XmlAttribute
-            xmlns = xmlDoc.CreateAttribute("Name")
-            xmlns.Value = "VisioPrez"
+            Dim xmlname As XmlAttribute, xmlns As XmlAttribute
+            xmlname = xmlDoc.CreateAttribute("Name")
+            xmlname.Value = "VisioPrez"
+            xmlele.Attributes.Append(xmlname)
+            xmlns = xmlDoc.CreateAttribute("xmlns:MyNamespace")
+            xmlns.Value = "http://MySchemaUrl..."
             xmlele.Attributes.Append(xmlns)
-            xmlns2 = xmlDoc.CreateAttribute("xmlns:MyNamespace")
-            xmlns2.Value = "http://MySchemaUrl..."
-            xmlele.Attributes.Append(xmlns2)
 
             AjoutePropXML(xmlDoc, xmlele, "Titre", Titre)
             AjoutePropXML(xmlDoc, xmlele, "ModelePP", ModelePP)
