@@ -20,7 +20,7 @@ Public Class FormPrez
         If ListView1.SelectedItems.Count > 0 Then
             Dim CDiap As ClassDiapo = CType(ListView1.SelectedItems(0).Tag, VisioPrezAddIn.ClassDiapo)
             TextBoxTitreDiapo.Text = CDiap.Titre
-            Dim cal As ListViewItem
+            Dim item As ListViewItem
 
             ListViewCalques.Items.Clear()
 
@@ -46,26 +46,26 @@ Public Class FormPrez
                 LabelHauteur.Text = CDiap.vHeight.ToString
 
                 v = VisioPrez.oApp.ActiveDocument.Pages(CDiap.PageName)
-                For Each cal_ As Layer In v.Layers
+                For Each cal As Layer In v.Layers
                     Dim cc As ClassCalque = Nothing
 
                     ' Layer states are cached on the slide by layer name. On the first visit each
                     ' layer is seeded from the page, where a formula of "0" counts as hidden.
-                    If CDiap.Calques.Contains(cal_.Name) Then
-                        cc = CDiap.Calques.Item(cal_.Name)
+                    If CDiap.Calques.Contains(cal.Name) Then
+                        cc = CDiap.Calques.Item(cal.Name)
                     Else
                         cc = New ClassCalque
-                        cc.Nom = cal_.Name
-                        cc.Visible = Not (cal_(VisLayerProperties.visLayerVisible).FormulaU = "0")
+                        cc.Nom = cal.Name
+                        cc.Visible = Not (cal(VisLayerProperties.visLayerVisible).FormulaU = "0")
                         CDiap.Calques.Add(cc)
                     End If
 
                     ' "calque" is the key of the only image in ImageList1.
-                    cal = ListViewCalques.Items.Add(cc.Nom, cc.Nom, "calque")
+                    item = ListViewCalques.Items.Add(cc.Nom, cc.Nom, "calque")
                     ' Checked is set before Tag. The ItemChecked event raised here finds no
                     ' ClassCalque, so filling the list never writes to the page.
-                    cal.Checked = cc.Visible
-                    cal.Tag = cc
+                    item.Checked = cc.Visible
+                    item.Tag = cc
                 Next
             Catch er As Exception
             End Try
