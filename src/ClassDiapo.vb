@@ -226,7 +226,7 @@ Public Class ClassDiapo
 
             VisioPrez.oApp.ActiveWindow.ShowRulers = Me.ShowRulers
             VisioPrez.oApp.ActiveWindow.ShowScrollBars = Me.ShowScrollBars
-            VisioPrez.oApp.ActiveWindow.ShowGuides = CType(Me.ShowGuides, Int16)
+            VisioPrez.oApp.ActiveWindow.ShowGuides = Me.ShowGuides
             VisioPrez.oApp.ActiveWindow.ShowPageTabs = Me.ShowPageTab
             VisioPrez.oApp.ActiveWindow.ShowGrid = Me.ShowGrid
 

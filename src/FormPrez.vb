@@ -18,7 +18,7 @@ Public Class FormPrez
 
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ListView1.SelectedIndexChanged
         If ListView1.SelectedItems.Count > 0 Then
-            Dim CDiap As ClassDiapo = CType(ListView1.SelectedItems(0).Tag, VisioPrezAddIn.ClassDiapo)
+            Dim CDiap As ClassDiapo = ListView1.SelectedItems(0).Tag
             TextBoxTitreDiapo.Text = CDiap.Titre
             Dim item As ListViewItem
 
@@ -224,7 +224,7 @@ Public Class FormPrez
             Try
                 ' With no slide selected, SelectedItems(0) throws and the Try discards the change
                 ' to the page.
-                Dim CDiap As ClassDiapo = CType(ListView1.SelectedItems(0).Tag, VisioPrezAddIn.ClassDiapo)
+                Dim CDiap As ClassDiapo = ListView1.SelectedItems(0).Tag
                 Dim v As Page = VisioPrez.oApp.ActiveDocument.Pages(CDiap.PageName)
                 Dim cal As Layer = v.Layers(cc.Nom)
                 If cc.Visible Then
@@ -242,7 +242,7 @@ Public Class FormPrez
     Private Sub CheckBoxShowRulers_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxShowRulers.CheckedChanged
         Try
             ' With no selection this throws, and the checkbox change is dropped silently.
-            Dim CDiap As ClassDiapo = CType(ListView1.SelectedItems(0).Tag, VisioPrezAddIn.ClassDiapo)
+            Dim CDiap As ClassDiapo = ListView1.SelectedItems(0).Tag
             CDiap.ShowRulers = CheckBoxShowRulers.Checked
             If VisioPrez.oApp.ActiveWindow IsNot Nothing Then VisioPrez.oApp.ActiveWindow.ShowRulers = CDiap.ShowRulers
         Catch er As Exception
@@ -252,7 +252,7 @@ Public Class FormPrez
 
     Private Sub CheckBoxShowScrollBar_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxShowScrollBar.CheckedChanged
         Try
-            Dim CDiap As ClassDiapo = CType(ListView1.SelectedItems(0).Tag, VisioPrezAddIn.ClassDiapo)
+            Dim CDiap As ClassDiapo = ListView1.SelectedItems(0).Tag
             If CheckBoxShowScrollBar.Checked Then
                 CDiap.ShowScrollBars = 5
             Else
@@ -266,7 +266,7 @@ Public Class FormPrez
 
     Private Sub CheckBoxShowGrid_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxShowGrid.CheckedChanged
         Try
-            Dim CDiap As ClassDiapo = CType(ListView1.SelectedItems(0).Tag, VisioPrezAddIn.ClassDiapo)
+            Dim CDiap As ClassDiapo = ListView1.SelectedItems(0).Tag
             CDiap.ShowGrid = CheckBoxShowGrid.Checked
             If VisioPrez.oApp.ActiveWindow IsNot Nothing Then VisioPrez.oApp.ActiveWindow.ShowGrid = CDiap.ShowGrid
         Catch er As Exception
@@ -276,7 +276,7 @@ Public Class FormPrez
 
     Private Sub CheckBoxShowPageTab_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxShowPageTab.CheckedChanged
         Try
-            Dim CDiap As ClassDiapo = CType(ListView1.SelectedItems(0).Tag, VisioPrezAddIn.ClassDiapo)
+            Dim CDiap As ClassDiapo = ListView1.SelectedItems(0).Tag
             CDiap.ShowPageTab = CheckBoxShowPageTab.Checked
             If VisioPrez.oApp.ActiveWindow IsNot Nothing Then VisioPrez.oApp.ActiveWindow.ShowPageTabs = (CDiap.ShowPageTab <> 0)
         Catch er As Exception
@@ -286,7 +286,7 @@ Public Class FormPrez
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If ListView1.SelectedItems.Count > 0 Then
-            ClipDiapo = CType(ListView1.SelectedItems(0).Tag, VisioPrezAddIn.ClassDiapo)
+            ClipDiapo = ListView1.SelectedItems(0).Tag
         End If
     End Sub
 
@@ -296,7 +296,7 @@ Public Class FormPrez
             ' Only the four view coordinates are copied. Window options and layers stay as they
             ' are.
             If MsgBox("Make this slide's view similar to " & ClipDiapo.Titre & "?", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
-                Dim CDiap As ClassDiapo = CType(ListView1.SelectedItems(0).Tag, VisioPrezAddIn.ClassDiapo)
+                Dim CDiap As ClassDiapo = ListView1.SelectedItems(0).Tag
 
                 CDiap.vTop = ClipDiapo.vTop
                 CDiap.vLeft = ClipDiapo.vLeft
